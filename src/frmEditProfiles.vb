@@ -474,6 +474,7 @@ Public Class frmEditProfiles
             If Not LoadProfiles(strProfilesFile, ProfileList, strError) Then
                 Throw New System.ApplicationException(strError)
             End If
+            Call LoadProfileList()
 
         Catch ex As Exception
             Call MsgBox("Error saving profile!" & vbCrLf & vbCrLf & _
@@ -491,9 +492,9 @@ Public Class frmEditProfiles
 
     Private Sub cmdExitProfileEditor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExitProfileEditor.Click
 
-        ' Hide keeps this instance and its state, and does not raise FormClosing. The position and
-        ' setup data are saved only on a real close.
-        Me.Hide()
+        ' The form has no control box, so this is its only close: Close raises FormClosing, which
+        ' saves the position and setup data.
+        Me.Close()
 
     End Sub
 

@@ -78,7 +78,7 @@ Public Class frmSetup
             cboMonitorSoundCard.SelectedIndex = 0
 
             'find the selected combos
-            For i = 1 To (DeviceList.Count - 1)
+            For i = 0 To (DeviceList.Count - 1)
                 If DeviceList.Item(i).Description = TXAudioDeviceName Then
                     ' Combo index 0 is the blank entry, so DeviceList item i sits at combo index i
                     ' + 1, e.g. device 2 is combo item 3.

@@ -348,6 +348,7 @@ DONE:
 
          'initialize ALL variables
          CurrentMessage = -1
+         CurrentProfile.Initialize()
 
          'set up our toolstrip
          SetupToolStrip()

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class frmSplash
+Partial Class SplashScreen
 #Region "Windows Form Designer generated code "
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> Protected Overloads Overrides Sub Dispose(ByVal Disposing As Boolean)
@@ -22,7 +22,7 @@ Partial Class frmSplash
 	Public WithEvents lblVersion As System.Windows.Forms.Label
 	Public WithEvents lblProductName As System.Windows.Forms.Label
 	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
-		Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmSplash))
+		Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(SplashScreen))
 		Me.ToolTip1 = New System.Windows.Forms.ToolTip
 		Me.imgLogo = New System.Windows.Forms.PictureBox
 		Me.lblCopyright = New System.Windows.Forms.Label

@@ -1,7 +1,7 @@
 Option Compare Text
 Option Explicit On
 Option Strict On
-Friend Class frmSplash
+Friend Class SplashScreen
     Inherits System.Windows.Forms.Form
 
     <System.Diagnostics.DebuggerNonUserCode()> Public Sub New()
@@ -25,22 +25,30 @@ Friend Class frmSplash
         InitializeComponent()
     End Sub
 
-	Public Shared Property DefInstance() As frmSplash
+    ''' <summary>
+    ''' Creates the splash screen and shows it at once through Display, with the same seven arguments.
+    ''' </summary>
+    Public Sub New(ByVal Name As String, ByVal Version As String, ByVal Description As String, ByVal Copyright As String, ByVal Delay As Double, ByVal CloseOnTimeout As Boolean, ByVal AlwaysOnTop As Boolean)
+        Me.New()
+        Display(Name, Version, Description, Copyright, Delay, CloseOnTimeout, AlwaysOnTop)
+    End Sub
+
+	Public Shared Property DefInstance() As SplashScreen
 		Get
 			' A disposed default, for example after closing on timeout, is replaced, so a disposed
 			' form is never returned.
 			If m_vb6FormDefInstance Is Nothing OrElse m_vb6FormDefInstance.IsDisposed Then
 				m_InitializingDefInstance = True
-				m_vb6FormDefInstance = New frmSplash()
+				m_vb6FormDefInstance = New SplashScreen()
 				m_InitializingDefInstance = False
 			End If
 			DefInstance = m_vb6FormDefInstance
 		End Get
-		Set(ByVal value As frmSplash)
+		Set(ByVal value As SplashScreen)
 			m_vb6FormDefInstance = value
 		End Set
 	End Property
-	Private Shared m_vb6FormDefInstance As frmSplash
+	Private Shared m_vb6FormDefInstance As SplashScreen
     Private Shared m_InitializingDefInstance As Boolean
 
     Private Sub frmSplash_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
