@@ -103,7 +103,7 @@ Public Class JobTests
         Assert.Equal("CQ", Main.btnMessage0.Text)
         Assert.False(Main.btnMessage1.Enabled)
 
-        Dim Lines As String = SoundLines(Sub() MouseUp(Main.btnMessage0, MouseButtons.Left))
+        Dim Lines As String = SoundLines(Sub() Assert.Empty(ClosingDialogs(Sub() MouseUp(Main.btnMessage0, MouseButtons.Left))))
         Assert.Contains("Play """ & CQ & """ on ""Primary Sound Driver""", Lines)
         Assert.Equal(NO_MESSAGE, CurrentMessage)
         Assert.False(PTTactive)
@@ -142,7 +142,7 @@ Public Class JobTests
         Main = StartMainForm("Test")
         ClickMonitor()
         Assert.True(MonitorOn)
-        Assert.Contains("Play """ & CQ & """ on ""Stand-in Sound Card""", SoundLines(Sub() MouseUp(Main.btnMessage0, MouseButtons.Left)))
+        Assert.Contains("Play """ & CQ & """ on ""Stand-in Sound Card""", SoundLines(Sub() Assert.Empty(ClosingDialogs(Sub() MouseUp(Main.btnMessage0, MouseButtons.Left)))))
         Main.Dispose()
     End Sub
 
@@ -153,7 +153,7 @@ Public Class JobTests
         Dim QRZ As String = WriteWav("qrz.wav", 0.2)
         SaveSetupAndProfile(CQ, QRZ)
         Dim Main As frmVoiceKeyer = StartMainForm("Test")
-        Dim Command As Action(Of String) = Sub(Text) CallPrivate(Main, "ProcessSerialCommand", Text)
+        Dim Command As Action(Of String) = Sub(Text) Assert.Empty(ClosingDialogs(Sub() CallPrivate(Main, "ProcessSerialCommand", Text)))
 
         Assert.Contains("Play """ & QRZ & """", SoundLines(Sub() Command("s03;")))
         ' Out of range, and R while repeat is off: used up, nothing played.
