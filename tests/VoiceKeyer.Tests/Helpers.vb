@@ -21,17 +21,27 @@ Friend Module Helpers
         Global.VoiceKeyer.My.MySettings.Default("PADfileURL") = New Uri(FileName).AbsoluteUri
     End Sub
 
-    ''' <summary>Saves the setup file with the primary sound driver as transmit card, and the profile "Test" whose messages 1 and 3 play the given files.</summary>
-    Friend Sub SaveSetupAndProfile(Message1 As String, Message3 As String)
+    ''' <summary>Creates and loads the setup file, as the start does.</summary>
+    Friend Sub CreateAndLoadSetup()
         strSetupFile = MyInfo.DataPath & MyInfo.Name & ".xml"
         Assert.True(CreateSetupFile())
         Assert.True(LoadXMLdata(strSetupFile, dsSetup))
-        TXAudioDeviceName = "Primary Sound Driver"
-        Assert.True(SaveXMLdata(strSetupFile, dsSetup))
+    End Sub
 
+    ''' <summary>Creates and loads the profiles file, as the start does.</summary>
+    Friend Sub CreateAndLoadProfiles()
         strProfilesFile = MyInfo.DataPath & "Profiles.xml"
         Assert.True(CreateProfilesFile())
         Assert.True(LoadProfiles(strProfilesFile, ProfileList))
+    End Sub
+
+    ''' <summary>Saves the setup file with the primary sound driver as transmit card, and the profile "Test" whose messages 1 and 3 play the given files.</summary>
+    Friend Sub SaveSetupAndProfile(Message1 As String, Message3 As String)
+        CreateAndLoadSetup()
+        TXAudioDeviceName = "Primary Sound Driver"
+        Assert.True(SaveXMLdata(strSetupFile, dsSetup))
+
+        CreateAndLoadProfiles()
         Dim Profile As strucProfile
         Profile.Initialize()
         Profile.Name = "Test"

@@ -25,9 +25,7 @@ Public Class JobTests
     <Fact>
     Public Sub SetupValuesSurviveSaveAndReload()
         PrepareStart()
-        strSetupFile = MyInfo.DataPath & "VoiceKeyer.xml"
-        Assert.True(CreateSetupFile())
-        Assert.True(LoadXMLdata(strSetupFile, dsSetup))
+        CreateAndLoadSetup()
         PTTport = "COM3"
         UseRTSforPTT = True
         PTTDropDelay = 250
@@ -48,9 +46,7 @@ Public Class JobTests
     <Fact>
     Public Sub SetupDialogKeepsTheFirstSoundDeviceAsTransmitCard()
         PrepareStart()
-        strSetupFile = MyInfo.DataPath & "VoiceKeyer.xml"
-        Assert.True(CreateSetupFile())
-        Assert.True(LoadXMLdata(strSetupFile, dsSetup))
+        CreateAndLoadSetup()
         DeviceList = New Microsoft.DirectX.DirectSound.DevicesCollection
         TXAudioDeviceName = DeviceList(0).Description
 
@@ -66,9 +62,7 @@ Public Class JobTests
     <Fact>
     Public Sub ProfileSurvivesSaveAndReloadUntilDeleted()
         PrepareStart()
-        strProfilesFile = MyInfo.DataPath & "Profiles.xml"
-        Assert.True(CreateProfilesFile())
-        Assert.True(LoadProfiles(strProfilesFile, ProfileList))
+        CreateAndLoadProfiles()
         Dim Profile As strucProfile
         Profile.Initialize()
         Profile.Name = "Jim's contest"
