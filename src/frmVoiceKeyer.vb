@@ -197,6 +197,8 @@ DONE:
          If Not Directory.Exists(MyInfo.DataPath) Then
             ' Moves the old folder only when the new one does not exist yet.
             If Directory.Exists(oldDataPath) Then
+               'the move needs the new folder's parent
+               Directory.GetParent(Path.GetDirectoryName(MyInfo.DataPath)).Create()
                Directory.Move(oldDataPath, MyInfo.DataPath)
             Else
                Directory.CreateDirectory(MyInfo.DataPath)

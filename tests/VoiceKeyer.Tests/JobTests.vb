@@ -23,6 +23,26 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub StartMovesTheOldDataFolderWhenTheNewFolderAndItsParentAreMissing()
+        PrepareStart()
+        CreateAndLoadProfiles()
+        Dim Profile As strucProfile
+        Profile.Initialize()
+        Profile.Name = "Old"
+        Assert.True(SaveProfile(Profile))
+        Dim OldDataPath As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "GaldaRo", MyInfo.Name)
+        Directory.CreateDirectory(Path.GetDirectoryName(OldDataPath))
+        Directory.Move(MyInfo.DataPath, OldDataPath)
+        Directory.GetParent(Path.GetDirectoryName(MyInfo.DataPath)).Delete()
+
+        Dim Main As frmVoiceKeyer = StartMainForm()
+        Assert.True(File.Exists(MyInfo.DataPath & "Profiles.xml"))
+        Assert.False(Directory.Exists(OldDataPath))
+        Assert.Equal({"Old"}, DirectCast(Member(Main, "tscomboProfile"), ToolStripComboBox).Items.Cast(Of String))
+        Main.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub SetupValuesSurviveSaveAndReload()
         PrepareStart()
         CreateAndLoadSetup()
