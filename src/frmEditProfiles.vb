@@ -355,8 +355,15 @@ Public Class frmEditProfiles
                           MsgBoxStyle.YesNo + MsgBoxStyle.Critical, "CONFIRM PROFILE DELETE") = MsgBoxResult.Yes Then
                     'Delete the profile!
                     If Not DeleteProfile(cboSelectProfile.Text, strError) Then
-                        Throw New System.ApplicationException("Error deleting profile named '" & Me.txtProfileName.Text & "'")
+                        Throw New System.ApplicationException("Error deleting profile named '" & cboSelectProfile.Text & "'" & vbCrLf & vbCrLf & strError)
                     End If
+
+                    'REFRESH PROFILE LIST
+                    If Not LoadProfiles(strProfilesFile, ProfileList, strError) Then
+                        Throw New System.ApplicationException(strError)
+                    End If
+                    Call LoadProfileList()
+                    Call EditProfile.Initialize()    'the deleted profile is no longer edited
                 End If
 
             End If
@@ -375,7 +382,8 @@ Public Class frmEditProfiles
 
             'RELOAD DATA FROM DATABASE
             If cboSelectProfile.SelectedIndex > -1 Then
-                If Not GetProfile(cboSelectProfile.Text, EditProfile, strError) Then
+                ' Index 0 is the "<Add New Profile>" placeholder, which has nothing to reload.
+                If cboSelectProfile.SelectedIndex > 0 AndAlso Not GetProfile(cboSelectProfile.Text, EditProfile, strError) Then
                     Call MsgBox(cboSelectProfile.Text & " -- Error getting profile data from database!" & vbCrLf & vbCrLf & _
                                 "ERROR:  " & strError, MsgBoxStyle.DefaultButton1 + _
                                 MsgBoxStyle.Exclamation, _
@@ -481,6 +489,7 @@ Public Class frmEditProfiles
                         "ERROR:  " & ex.Message, MsgBoxStyle.DefaultButton1 + _
                         MsgBoxStyle.Exclamation, _
                         "ERROR SAVING PROFILE!")
+            Exit Sub    'keep the edits so the save can be tried again
         End Try
 
         'DISPLAY DATA

@@ -101,8 +101,9 @@ Public Class frmSetup
             txtMonitorVolume.Text = Str(MonitorVolume)
 
             'Find the comb box selections
+            ' If PTTport matches no item, nothing is selected and Save keeps the stored port.
+            NewPTTport = PTTport
             For i = 0 To (cboPTTport.Items.Count - 1)
-                ' If PTTport matches no item, nothing is selected and NewPTTport is not set.
                 If cboPTTport.Items.Item(i).ToString = PTTport Then
                     cboPTTport.SelectedIndex = i
                     Exit For
@@ -152,9 +153,9 @@ Public Class frmSetup
             End If
 
             'Find the Trigger Port setting
+            ' If TriggerPort matches no item, nothing is selected and Save keeps the stored port.
+            NewTriggerPort = TriggerPort
             For i = 0 To (cboTriggerPort.Items.Count - 1)
-                ' If TriggerPort matches no item, nothing is selected and NewTriggerPort is not
-                ' set.
                 If cboTriggerPort.Items.Item(i).ToString = TriggerPort Then
                     cboTriggerPort.SelectedIndex = i
                     Exit For

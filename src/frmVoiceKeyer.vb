@@ -205,12 +205,13 @@ DONE:
             End If
          End If
 
-         ' When both folders exist, the new one is kept and the old one's files are deleted.
+         ' When both folders exist, the new one is kept and the old one is deleted with its
+         ' files and subfolders.
          If Directory.Exists(oldDataPath) Then
             For Each sFiles As String In Directory.GetFiles(oldDataPath, "*.*", SearchOption.AllDirectories)
                File.Delete(sFiles)
             Next
-            Directory.Delete(oldDataPath)
+            Directory.Delete(oldDataPath, True)
          End If
 
 
@@ -506,6 +507,12 @@ DONE:
    ''' </summary>
    Private Sub comPTT_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles comPTT.DataReceived
       Try
+         'the port raises this on its own thread: handle it on the form's thread, as clicks and keys are
+         If Me.InvokeRequired Then
+            Me.BeginInvoke(New SerialDataReceivedEventHandler(AddressOf comPTT_DataReceived), sender, e)
+            Exit Sub
+         End If
+
          'if data received on serial port, process accordingly
          If comPTT.BytesToRead > 0 Then
             bfrPTT &= comPTT.ReadExisting()
@@ -539,6 +546,12 @@ DONE:
    ''' </summary>
    Private Sub comTrigger_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles comTrigger.DataReceived
       Try
+      'the port raises this on its own thread: handle it on the form's thread, as clicks and keys are
+      If Me.InvokeRequired Then
+         Me.BeginInvoke(New SerialDataReceivedEventHandler(AddressOf comTrigger_DataReceived), sender, e)
+         Exit Sub
+      End If
+
       'if data received on serial port, process accordingly
       If comTrigger.BytesToRead > 0 Then
          bfrTrigger &= comTrigger.ReadExisting()
@@ -850,6 +863,9 @@ DONE:
 
                'refresh profile list
                If Not LoadProfiles(strProfilesFile, ProfileList, strMsg) Then
+                  MsgBox("Error loading profile data!" & vbCrLf & vbCrLf & _
+                     strMsg, MsgBoxStyle.OkOnly Or MsgBoxStyle.Critical, _
+                     "PROFILE DATA ERROR!")
                End If
                'reload list of profile names
                tscomboProfile.Items.Clear()

@@ -672,7 +672,7 @@ Module modVoiceKeyer
 	Friend Function MonitorAudioDeviceOkay() As Boolean
 
 		Try
-			Return (TXAudioDeviceName <> "") And Not IsNothing(MonitorDevice)
+			Return (MonitorDeviceName <> "") And Not IsNothing(MonitorDevice)
 		Catch ex As Exception
 			LogException(ex, True)
 			End

@@ -10,9 +10,12 @@ Module modXMLparser
             Optional ByRef Attributes As String = Nothing, Optional ByRef ErrMsg As String = Nothing) As Boolean
         Try
             Dim EndTag, I As Integer
-            ' Only the first "<TagName" is found, ignoring case, so a longer tag that starts with
-            ' the same name, such as "<TagNameX", also matches.
+            ' The first "<TagName" is found, ignoring case. A longer tag that starts with the same
+            ' name, such as "<TagNameX", is skipped: the name must end in ">" or white space.
             I = InStr(XMLtext, "<" & TagName, CompareMethod.Text)
+            Do While I > 0 AndAlso Mid$(XMLtext, I + Len("<" & TagName), 1).Trim.Trim(">"c) <> ""
+                I = InStr(I + 1, XMLtext, "<" & TagName, CompareMethod.Text)
+            Loop
             If I = 0 Then
                 TagValue = ""
                 Attributes = ""

@@ -23,7 +23,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub StartMovesTheOldDataFolderWhenTheNewFolderAndItsParentAreMissing()
+    Public Sub StartMovesTheOldDataFolderOrDeletesItWhenBothExist()
         PrepareStart()
         CreateAndLoadProfiles()
         Dim Profile As strucProfile
@@ -39,6 +39,13 @@ Public Class JobTests
         Assert.True(File.Exists(MyInfo.DataPath & "Profiles.xml"))
         Assert.False(Directory.Exists(OldDataPath))
         Assert.Equal({"Old"}, DirectCast(Member(Main, "tscomboProfile"), ToolStripComboBox).Items.Cast(Of String))
+        Main.Dispose()
+
+        Directory.CreateDirectory(Path.Combine(OldDataPath, "WAV"))
+        File.WriteAllText(Path.Combine(OldDataPath, "WAV", "cq.wav"), "")
+        Main = StartMainForm()
+        Assert.False(Directory.Exists(OldDataPath))
+        Assert.True(File.Exists(MyInfo.DataPath & "Profiles.xml"))
         Main.Dispose()
     End Sub
 
@@ -64,11 +71,13 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub SetupDialogKeepsTheFirstSoundDeviceAsTransmitCard()
+    Public Sub SetupDialogKeepsTheFirstSoundDeviceAndPortsThatAreNotPresent()
         PrepareStart()
         CreateAndLoadSetup()
         DeviceList = New Microsoft.DirectX.DirectSound.DevicesCollection
         TXAudioDeviceName = DeviceList(0).Description
+        PTTport = "COM7"
+        TriggerPort = "COM8"
 
         Dim Dialog As New frmSetup
         Assert.Empty(ClosingDialogs(Sub()
@@ -77,6 +86,8 @@ Public Class JobTests
                                         Dialog.btnSave.PerformClick()
                                     End Sub))
         Assert.Equal(DeviceList(0).Description, TXAudioDeviceName)
+        Assert.Equal("COM7", PTTport)
+        Assert.Equal("COM8", TriggerPort)
     End Sub
 
     <Fact>
@@ -106,6 +117,23 @@ Public Class JobTests
         Assert.True(LoadProfiles(strProfilesFile, ProfileList))
         Assert.Null(ProfileList)
         Assert.False(GetProfile("Jim's contest", ReadBack))
+
+        ' Through the editor: a failed save keeps the edits, a save lists the profile, a delete unlists it.
+        Dim Editor As New frmEditProfiles
+        Editor.Show()
+        Editor.cboSelectProfile.SelectedIndex = 0
+        Editor.txtProfileName.Text = "Field day"
+        Dim ProfilesFile As String = strProfilesFile
+        strProfilesFile = MyInfo.DataPath & "missing\Profiles.xml"
+        Assert.Contains("MessageBoxForm", ClosingDialogs(Sub() Editor.btnSaveProfile.PerformClick()))
+        strProfilesFile = ProfilesFile
+        Assert.Equal("Field day", Editor.txtProfileName.Text)
+        Editor.btnSaveProfile.PerformClick()
+        Assert.Equal({"<Add New Profile>", "Field day"}, Editor.cboSelectProfile.Items.Cast(Of String))
+        Editor.cboSelectProfile.SelectedIndex = 1
+        Assert.Equal({"MessageBoxForm"}, ClosingDialogs(Sub() Editor.btnDeleteProfile.PerformClick(), Sub(Dialog) Dialog.DialogResult = DialogResult.Yes))
+        Assert.Equal({"<Add New Profile>"}, Editor.cboSelectProfile.Items.Cast(Of String))
+        Editor.Dispose()
     End Sub
 
     <Fact>

@@ -26,6 +26,8 @@ Public Class RuleTests
         Assert.True(GetXMLtag("<a><Program_Version os=""win"">2.1</Program_Version></a>", "program_version", Value, Attributes, ErrMsg))
         Assert.Equal("2.1", Value)
         Assert.Equal(" os=""win""", Attributes)
+        Assert.True(GetXMLtag("<Program_Version_Date>2026</Program_Version_Date><Program_Version>2.1</Program_Version>", "Program_Version", Value, Attributes, ErrMsg))
+        Assert.Equal("2.1", Value)
         Assert.False(GetXMLtag("<a>2.1</a>", "Program_Version", Value, Attributes, ErrMsg))
         Assert.Equal("Tag not found:  Program_Version", ErrMsg)
         Assert.False(GetXMLtag("<Program_Version>2.1", "Program_Version", Value, Attributes, ErrMsg))
