@@ -51,7 +51,6 @@ Public Class frmEditProfiles
             Me.cboHardwareTrigger.Items.Add("DSR")
 
             Call EditProfile.Initialize()    'initialize the profile array
-            Call EditProfile.Initialize()    'initialize the profile array
             Call LoadProfileList()
 
         Catch ex As Exception
@@ -424,7 +423,6 @@ Public Class frmEditProfiles
 
         Try
 
-            Dim MyDevice As DSOUND.Device
             Dim MyDescr As DSOUND.BufferDescription
 
             'init
@@ -433,7 +431,6 @@ Public Class frmEditProfiles
             End If
             MonitorBuffer = Nothing
             MyDescr = New DSOUND.BufferDescription
-            MyDevice = MonitorDevice
 
             MyDescr.ControlFrequency = False
             MyDescr.ControlPan = False
@@ -445,7 +442,7 @@ Public Class frmEditProfiles
             MyDescr.StickyFocus = False
 
             'play message
-            MonitorBuffer = New DSOUND.SecondaryBuffer(WAVfile, MyDescr, MyDevice)
+            MonitorBuffer = New DSOUND.SecondaryBuffer(WAVfile, MyDescr, MonitorDevice)
             ' DirectSound volume is in hundredths of a decibel, from -10000 up to 0 (full level).
             ' So MonitorVolume is read as decibels of attenuation: -10 gives -1000, which is 10 dB
             ' down.

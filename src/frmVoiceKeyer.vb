@@ -744,8 +744,6 @@ DONE:
    ''' </summary>
    Private Sub tsudRepeatDelay_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
       Try
-         Dim strMsg As String = ""
-
          'ignore ALL processing until startup is complete
          If IsStartup Then Exit Sub
 
@@ -1453,11 +1451,8 @@ DONE:
             ' down.
             TxAudioBuffer.Volume = 100 * TxAudioVolume
 
-            'play flags
-            Dim pds3 As DirectSound.BufferPlayFlags
-
             'start playback
-            TxAudioBuffer.Play(0, pds3)
+            TxAudioBuffer.Play(0, DirectSound.BufferPlayFlags.Default)
 
             If MonitorOn Then
                'clean up old buffer
@@ -1479,7 +1474,7 @@ DONE:
                MonitorBuffer.Volume = 100 * MonitorVolume
 
                'start playback
-               MonitorBuffer.Play(0, pds3)
+               MonitorBuffer.Play(0, DirectSound.BufferPlayFlags.Default)
             End If
 
 
@@ -1586,11 +1581,8 @@ DONE:
          ' Same scaling: the volume setting in dB times 100.
          TxAudioBuffer.Volume = 100 * TxAudioVolume
 
-         'play flags
-         Dim pds3 As BufferPlayFlags
-
          'start playback
-         TxAudioBuffer.Play(0, pds3)
+         TxAudioBuffer.Play(0, BufferPlayFlags.Default)
 
          If MonitorOn Then
             'clean up old buffer
@@ -1612,7 +1604,7 @@ DONE:
             MonitorBuffer.Volume = 100 * MonitorVolume
 
             'start playback
-            MonitorBuffer.Play(0, pds3)
+            MonitorBuffer.Play(0, BufferPlayFlags.Default)
          End If
 
 
@@ -1798,10 +1790,6 @@ DONE:
          Me.tsbtnSetupHardware.ToolTipText = "Setup hardware."
 
 
-         'add one more separator
-         Dim tsSeparator213 As ToolStripSeparator
-         tsSeparator213 = New ToolStripSeparator
-
          'add HELP button (right justified)
          Me.tsbtnHelp = New System.Windows.Forms.ToolStripButton
          Me.tsbtnHelp.Name = "tsbtnHelp"
@@ -1819,10 +1807,6 @@ DONE:
          Me.tsbtnAbout.Text = "About"
          Me.tsbtnAbout.ToolTipText = "Display program information."
          Me.tsbtnAbout.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
-
-         'add one more separator
-         Dim tsSeparator214 As ToolStripSeparator
-         tsSeparator214 = New ToolStripSeparator
 
          'add minimize button (right justified)
          Me.tsbtnMinimize = New System.Windows.Forms.ToolStripButton

@@ -111,7 +111,6 @@ Module modData
         'corresponding to the specified index.
 
         Try
-            Dim strFilter As String = strIndexColumn & " = '" & Replace(strIndexValue, "'", "''") & "'"
             ' Single quotes in the index value are doubled, so ab'c is matched as 'ab''c'. The
             ' column name goes in unquoted and must be one Select can parse. Only the first
             ' matching row is used.

@@ -370,10 +370,6 @@ Module modVoiceKeyer
 		Try
 			Dim column As DataColumn
 
-			Dim b As Byte = 0
-			Dim t As Type = b.GetType
-			Dim typeQual As String = t.AssemblyQualifiedName
-
 			' Create Profiles table
 			Dim myTable As DataTable = New DataTable("Profiles")
 
