@@ -128,14 +128,14 @@ Public Class frmVoiceKeyer
             Case Keys.F10
                Msg = 9
             Case Else
-               Msg = -1
+               Msg = NO_MESSAGE
          End Select
 
          'if it wasn't ANY message, ignore the keypress and bug out
-         If Msg = -1 Then GoTo DONE
+         If Msg = NO_MESSAGE Then GoTo DONE
 
          'if there's no message playing, try to send this message
-         If CurrentMessage = -1 Then
+         If CurrentMessage = NO_MESSAGE Then
             'if the ALT key is used, set up to repeat this message
             If e.Alt Then
                'set up to repeatedly send this message
@@ -350,7 +350,7 @@ DONE:
          End If
 
          'initialize ALL variables
-         CurrentMessage = -1
+         CurrentMessage = NO_MESSAGE
          CurrentProfile.Initialize()
 
          'set up our toolstrip
@@ -466,7 +466,7 @@ DONE:
                'determine if we can send or not
 
                'process "send message" if no message is sending
-               If CurrentMessage = -1 Then
+               If CurrentMessage = NO_MESSAGE Then
                   SendMessage(Msg)
                Else
                   If CurrentMessage = Msg Then
@@ -480,7 +480,7 @@ DONE:
             Case System.Windows.Forms.MouseButtons.Right
                'only look at FIRST repeat attempt
                If RepeatEnabled And (RepeatDelay > 0) Then
-                  If CurrentMessage = -1 Then
+                  If CurrentMessage = NO_MESSAGE Then
                      RepeatMessage(Msg)
                   Else
                      If CurrentMessage = Msg Then
@@ -1159,8 +1159,8 @@ DONE:
 
          'make sure PTT is off
          PTT(CurrentMessage) = False
-         ' -1 means no message is playing; every send path checks it before starting.
-         CurrentMessage = -1
+         ' NO_MESSAGE means no message is playing; every send path checks it before starting.
+         CurrentMessage = NO_MESSAGE
       Catch ex As Exception
          LogException(ex, True)
          End
@@ -1374,7 +1374,7 @@ DONE:
          ' STOP may appear anywhere in the instruction. It only acts while a message is playing,
          ' and it also ends any repeat loop.
          If strInstruction Like "*STOP*" Then
-            If CurrentMessage <> -1 Then
+            If CurrentMessage <> NO_MESSAGE Then
                'kill this message
                AbortMessage()
 
@@ -1407,10 +1407,10 @@ DONE:
          End If
 
          'only process if no message is playing
-         If CurrentMessage <> -1 Then Exit Sub
+         If CurrentMessage <> NO_MESSAGE Then Exit Sub
 
          ' Claimed before the loop, so every other send request is turned away until the loop ends
-         ' and resets this to -1.
+         ' and resets this to NO_MESSAGE.
          CurrentMessage = MsgNr
 
          'set repeat state
@@ -1498,7 +1498,7 @@ DONE:
          Loop
 
          'clean up after playing a repeat message
-         CurrentMessage = -1
+         CurrentMessage = NO_MESSAGE
 
       Catch ex As Exception
          LogException(ex, True)
@@ -1543,7 +1543,7 @@ DONE:
          End If
 
          'only process if no message is playing
-         If CurrentMessage <> -1 Then Exit Sub
+         If CurrentMessage <> NO_MESSAGE Then Exit Sub
 
          'make sure message file exists before we continue
          If Not File.Exists(CurrentProfile.Messages(MsgNr).WAVfile) Then
@@ -1624,7 +1624,7 @@ DONE:
          PTT(MsgNr) = False
 
          'clean up after playing the message
-         CurrentMessage = -1
+         CurrentMessage = NO_MESSAGE
 
       Catch ex As Exception
          LogException(ex, True)
