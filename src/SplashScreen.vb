@@ -51,7 +51,7 @@ Friend Class SplashScreen
 	Private Shared m_vb6FormDefInstance As SplashScreen
     Private Shared m_InitializingDefInstance As Boolean
 
-    Private Sub frmSplash_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub SplashScreen_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.SetStyle(ControlStyles.SupportsTransparentBackColor, True)
     End Sub
 
@@ -60,7 +60,7 @@ Friend Class SplashScreen
     ''' exception ends the program.
     ''' </summary>
     Public Sub Display(Optional ByVal Name As String = "WELVINOR Software", Optional ByVal Version As String = "Version 1.0.0", Optional ByVal Description As String = "Quality Software by " & vbCrLf & "Contoso Radio Works", Optional ByVal Copyright As String = "<now>", Optional ByVal Delay As Double = 5.0, Optional ByVal CloseOnTimeout As Boolean = True, Optional ByVal AlwaysOnTop As Boolean = True)
-        Dim Threshhold As Date
+        Dim Threshold As Date
         Try
             Me.lblProductName.Text = Name
             Me.lblVersion.Text = Version
@@ -75,10 +75,10 @@ Friend Class SplashScreen
             TopMost = AlwaysOnTop
             Show()
             ' Delay is in seconds and may be fractional. Zero or a negative value skips the wait.
-            Threshhold = Now.AddSeconds(Delay)
+            Threshold = Now.AddSeconds(Delay)
             ' DoEvents keeps the form painting and responding while this busy loop holds a CPU
             ' core for the whole delay.
-            Do While Now < Threshhold
+            Do While Now < Threshold
                 System.Windows.Forms.Application.DoEvents()
             Loop
             If CloseOnTimeout Then

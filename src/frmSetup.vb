@@ -34,7 +34,7 @@ Public Class frmSetup
     End Sub
 
     'Statup the set up dialog
-    Private Sub frmVoiceKeyerSetup_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSetup_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim i As Integer
         Dim newPort As String
         Dim newTrig As String
@@ -224,7 +224,7 @@ Public Class frmSetup
     End Sub
 
     'Check whether may or may not use the DTR for PTT
-    Private Sub chkDTR_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkDTR.CheckedChanged
+    Private Sub chkDTR_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkDTR.CheckedChanged
         NewDTR = chkDTR.Checked
     End Sub
 
@@ -234,7 +234,7 @@ Public Class frmSetup
     End Sub
 
     'Check whether we may or may not use the PTT drop delay
-    Private Sub chkEnableTTDropDelay_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkPTTDropDelayOn.CheckedChanged
+    Private Sub chkPTTDropDelayOn_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkPTTDropDelayOn.CheckedChanged
         NewPTTDropDelayOn = chkPTTDropDelayOn.Checked
     End Sub
 
@@ -245,7 +245,7 @@ Public Class frmSetup
 
 
     'Should we use the RTS for PTT
-    Private Sub chkRTS_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkRTS.CheckedChanged
+    Private Sub chkRTS_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkRTS.CheckedChanged
         NewRTS = chkRTS.Checked
     End Sub
 

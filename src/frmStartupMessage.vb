@@ -1,6 +1,6 @@
 Public Class frmStartupMessage
 
-    Private Sub frmEditMessage_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmStartupMessage_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         lblText.Text = "If you use PowerSDR to create your .wav files, you must edit the files" & _
                        " before you can use them with VoiceKeyer." & vbCrLf & vbCrLf & _
