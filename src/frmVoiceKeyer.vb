@@ -969,7 +969,7 @@ DONE:
    ''' the primary device, which is created with the default constructor. Priority cooperative level
    ''' is set against this form's window. On any failure ErrMsg reports the device as not found.
    ''' </summary>
-   Private Function CreateSoundDevice(ByVal DeviceName As String, ByRef DeviceOject As DirectSound.Device, Optional ByRef ErrMsg As String = "") As Boolean
+   Private Function CreateSoundDevice(ByVal DeviceName As String, ByRef DeviceObject As DirectSound.Device, Optional ByRef ErrMsg As String = "") As Boolean
       'sets up the PRIMARY sound card in the system if Transmit is True
       'sets up the USER designated sound card in the system if Transmit is False
       Try
@@ -993,16 +993,16 @@ DONE:
          'set up primary sound card
          If Guid.Empty.Equals(DeviceList.Item(MyDevice).DriverGuid) Then
             'set primary devices for this application
-            DeviceOject = New Microsoft.DirectX.DirectSound.Device
-            DeviceOject.SetCooperativeLevel(Me, CooperativeLevel.Priority)
+            DeviceObject = New Microsoft.DirectX.DirectSound.Device
+            DeviceObject.SetCooperativeLevel(Me, CooperativeLevel.Priority)
          Else
             'set user-requested devices for this application
 
             'set the device with the DirectX guid from above
-            DeviceOject = New Microsoft.DirectX.DirectSound.Device(DeviceList.Item(MyDevice).DriverGuid)
+            DeviceObject = New Microsoft.DirectX.DirectSound.Device(DeviceList.Item(MyDevice).DriverGuid)
 
             'set soundcard for this application
-            DeviceOject.SetCooperativeLevel(Me, CooperativeLevel.Priority)
+            DeviceObject.SetCooperativeLevel(Me, CooperativeLevel.Priority)
          End If
 
          'done
@@ -1432,8 +1432,8 @@ DONE:
             TxAudioBuffer = Nothing
 
             'set up buffer description
-            Dim psde As DirectSound.BufferDescription = New DirectSound.BufferDescription
-            With psde
+            Dim BufferDesc As DirectSound.BufferDescription = New DirectSound.BufferDescription
+            With BufferDesc
                .ControlFrequency = False
                .ControlPan = False
                .ControlVolume = True
@@ -1445,7 +1445,7 @@ DONE:
 
             'set up for primary audio device
             'send message
-            TxAudioBuffer = New DirectSound.SecondaryBuffer(CurrentProfile.Messages(MsgNr).WAVfile, psde, TxAudioDevice)
+            TxAudioBuffer = New DirectSound.SecondaryBuffer(CurrentProfile.Messages(MsgNr).WAVfile, BufferDesc, TxAudioDevice)
             ' DirectSound volume is in hundredths of a decibel, with 0 as full level and negative
             ' values attenuating. The setting is therefore in dB: -10 gives -1000, which is 10 dB
             ' down.
@@ -1460,8 +1460,8 @@ DONE:
                MonitorBuffer = Nothing
 
                'send message
-               psde = New DirectSound.BufferDescription
-               With psde
+               BufferDesc = New DirectSound.BufferDescription
+               With BufferDesc
                   .ControlFrequency = False
                   .ControlPan = False
                   .ControlVolume = True
@@ -1470,7 +1470,7 @@ DONE:
                End With
 
                'try to load and play requested wav file on the monitor audio buffers
-               MonitorBuffer = New DirectSound.SecondaryBuffer(CurrentProfile.Messages(MsgNr).WAVfile, psde, MonitorDevice)
+               MonitorBuffer = New DirectSound.SecondaryBuffer(CurrentProfile.Messages(MsgNr).WAVfile, BufferDesc, MonitorDevice)
                MonitorBuffer.Volume = 100 * MonitorVolume
 
                'start playback
@@ -1566,8 +1566,8 @@ DONE:
          TxAudioBuffer = Nothing
 
          'set up buffer description
-         Dim psde As DirectSound.BufferDescription = New DirectSound.BufferDescription
-         With psde
+         Dim BufferDesc As DirectSound.BufferDescription = New DirectSound.BufferDescription
+         With BufferDesc
             .ControlFrequency = False
             .ControlPan = False
             .ControlVolume = True
@@ -1577,7 +1577,7 @@ DONE:
 
             'set up for primary audio device
             'send message
-         TxAudioBuffer = New DirectSound.Buffer(CurrentProfile.Messages(MsgNr).WAVfile, psde, TxAudioDevice)
+         TxAudioBuffer = New DirectSound.Buffer(CurrentProfile.Messages(MsgNr).WAVfile, BufferDesc, TxAudioDevice)
          ' Same scaling: the volume setting in dB times 100.
          TxAudioBuffer.Volume = 100 * TxAudioVolume
 
@@ -1590,8 +1590,8 @@ DONE:
             MonitorBuffer = Nothing
 
             'send message
-            psde = New DirectSound.BufferDescription
-            With psde
+            BufferDesc = New DirectSound.BufferDescription
+            With BufferDesc
                .ControlFrequency = False
                .ControlPan = False
                .ControlVolume = True
@@ -1600,7 +1600,7 @@ DONE:
             End With
 
             'try to load and play requested wav file on the monitor audio buffers
-            MonitorBuffer = New DirectSound.Buffer(CurrentProfile.Messages(MsgNr).WAVfile, psde, MonitorDevice)
+            MonitorBuffer = New DirectSound.Buffer(CurrentProfile.Messages(MsgNr).WAVfile, BufferDesc, MonitorDevice)
             MonitorBuffer.Volume = 100 * MonitorVolume
 
             'start playback
@@ -1711,8 +1711,8 @@ DONE:
          '------------------------------------------
 
          'add separator
-         Dim tsSeparator209 As ToolStripSeparator
-         tsSeparator209 = New ToolStripSeparator
+         Dim tsRepeatSeparator As ToolStripSeparator
+         tsRepeatSeparator = New ToolStripSeparator
 
          'set up repeat button
          If RepeatEnabled Then
@@ -1751,8 +1751,8 @@ DONE:
          End With
 
          'setup monitor button
-         Dim tsSeparator210 As ToolStripSeparator
-         tsSeparator210 = New ToolStripSeparator
+         Dim tsMonitorSeparator As ToolStripSeparator
+         tsMonitorSeparator = New ToolStripSeparator
 
          'set up monitor button
          If MonitorOn Then
@@ -1778,8 +1778,8 @@ DONE:
          End With
 
          'add one more separator
-         Dim tsSeparator212 As ToolStripSeparator
-         tsSeparator212 = New ToolStripSeparator
+         Dim tsSetupSeparator As ToolStripSeparator
+         tsSetupSeparator = New ToolStripSeparator
 
          'create SETUP HARDWARE button
          Me.tsbtnSetupHardware = New System.Windows.Forms.ToolStripButton
@@ -1846,9 +1846,9 @@ DONE:
          '-------------------------------
 
          Me.tsMain.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tslblProfile, tscomboProfile, Me.tsbtnEditProfiles, _
-            tsSeparator209, _
+            tsRepeatSeparator, _
             Me.tsbtnRepeat, Me.tsudRepeatDelay, _
-            tsSeparator210, Me.tsbtnMonitor, tsSeparator212, _
+            tsMonitorSeparator, Me.tsbtnMonitor, tsSetupSeparator, _
             Me.tsbtnSetupHardware, Me.tsStatusSeparator, _
             Me.tslblStatus, _
             Me.tsbtnExit, Me.tsbtnMinimize, Me.tsbtnAbout, _
