@@ -82,10 +82,10 @@ Public Class frmSetup
                 If DeviceList.Item(i).Description = TXAudioDeviceName Then
                     ' Combo index 0 is the blank entry, so DeviceList item i sits at combo index i
                     ' + 1, e.g. device 2 is combo item 3.
-                    cboTxAudioSoundCard.SelectedIndex = (i) + 1
+                    cboTxAudioSoundCard.SelectedIndex = i + 1
                 End If
                 If DeviceList.Item(i).Description = MonitorDeviceName Then
-                    cboMonitorSoundCard.SelectedIndex = (i) + 1
+                    cboMonitorSoundCard.SelectedIndex = i + 1
                 End If
             Next i
 
